@@ -79,6 +79,8 @@ Module fileoperation
             Form1.ClearAllFilesToolStripMenuItem.Enabled = True
             Form1.Button1.Enabled = True
             Form1.Button2.Enabled = True
+            Form1.SearchLyricsToolStripMenuItem.Enabled = True
+            Form1.ToolStripButton4.Enabled = True
             Form1.lbtotalfiles.Visible = True
         End If
     End Sub
