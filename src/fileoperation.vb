@@ -108,13 +108,13 @@ Module fileoperation
             filesToProcess = draggedFiles
         End If
 
-        ' One Try covers the whole loop, so a file TagLib cannot open stops the rest. Rows
-        ' added before it stay, Panel2 stays visible and cekdata is not run.
-        Try
-            Dim total As Integer = filesToProcess.Length
-            Dim idx As Integer = 0
+        ' Each file has its own Try, so a file TagLib cannot open is reported and the rest
+        ' still load; then Panel2 is hidden and cekdata runs as after a clean load.
+        Dim total As Integer = filesToProcess.Length
+        Dim idx As Integer = 0
 
-            For Each szFileName As String In filesToProcess
+        For Each szFileName As String In filesToProcess
+            Try
                 idx += 1
                 Form1.Panel3.Visible = False
                 Form1.PictureBox2.Visible = False
@@ -155,18 +155,17 @@ Module fileoperation
                     FileBitrate,
                     szFileName
                 )
-            Next
+            Catch ex As Exception
+                MsgBox(ex.Message)
+            End Try
+        Next
 
-            ' total counts the files chosen, which equals the rows added only when every file
-            ' loaded.
-            Form1.Label11.Text = $"All files loaded ({total} files)"
-            Form1.Panel2.Visible = False
-            Form1.UpdateItemCount()
-            fileoperation.cekdata()
-
-        Catch ex As Exception
-            MsgBox(ex.Message)
-        End Try
+        ' total counts the files chosen, which equals the rows added only when every file
+        ' loaded.
+        Form1.Label11.Text = $"All files loaded ({total} files)"
+        Form1.Panel2.Visible = False
+        Form1.UpdateItemCount()
+        fileoperation.cekdata()
     End Sub
 
     ''' <summary>
@@ -179,12 +178,12 @@ Module fileoperation
         Form1.OpenFileDialog1.FilterIndex = 1
         Form1.OpenFileDialog1.Multiselect = True
         If Form1.OpenFileDialog1.ShowDialog() = DialogResult.OK Then
-            Try
-                Dim total = Form1.OpenFileDialog1.FileNames.Length
+            Dim total = Form1.OpenFileDialog1.FileNames.Length
 
-                Dim index = 0
-                For Each szFileName As String In Form1.OpenFileDialog1.FileNames
+            Dim index = 0
+            For Each szFileName As String In Form1.OpenFileDialog1.FileNames
 
+                Try
                     index = index + 1
                     Form1.Panel3.Visible = False
                     Form1.PictureBox2.Visible = False
@@ -210,14 +209,14 @@ Module fileoperation
                     With Form1.DataGridView1
                         .Rows.Add(FileNames, FileSize, FileTitle, FileArtist, FileAlbum, FileYear, FileDuration, FileBitrate, szFileName)
                     End With
-                Next
-                Form1.Label11.Text = $"All files loaded ({total} files)"
-                Form1.Panel2.Visible = False
-                cekdata()
-                Form1.UpdateItemCount()
-            Catch ex As Exception
-                MsgBox(ex.Message)
-            End Try
+                Catch ex As Exception
+                    MsgBox(ex.Message)
+                End Try
+            Next
+            Form1.Label11.Text = $"All files loaded ({total} files)"
+            Form1.Panel2.Visible = False
+            cekdata()
+            Form1.UpdateItemCount()
 
         End If
     End Sub
@@ -228,11 +227,11 @@ Module fileoperation
     End Function
 
     ''' <summary>
-    ''' Only the Minutes and Seconds parts are used, each padded to two digits: 3 min 7 s gives
-    ''' "03:07".
+    ''' Whole minutes, hours included, and seconds, each padded to two digits: 3 min 7 s gives
+    ''' "03:07", and 1 h 5 min gives "65:00".
     ''' </summary>
     Private Function FormatDuration(duration As TimeSpan) As String
-        Return String.Format("{0:D2}:{1:D2}", duration.Minutes, duration.Seconds)
+        Return String.Format("{0:D2}:{1:D2}", CInt(Math.Floor(duration.TotalMinutes)), duration.Seconds)
     End Function
 
     ''' <summary>

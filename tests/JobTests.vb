@@ -92,12 +92,12 @@ Public Class JobTests
         Assert.Equal(1, Form1.DataGridView1.Rows.Count)
     End Sub
 
-    <Fact> Sub DropFiles_LoadsEach_AndStopsWithAMessageAtAFileTagLibCannotOpen()
+    <Fact> Sub DropFiles_LoadsEach_AndSkipsWithAMessageAFileTagLibCannotOpen()
         File.WriteAllText(Data("notes.txt"), "not audio")
         Assert.Equal("", Drop("a.mp3", "b.flac"))
         Assert.Equal(2, Form1.DataGridView1.Rows.Count)
-        Assert.NotEmpty(Drop("a.mp3", "notes.txt", "b.flac"))
-        Assert.Equal(3, Form1.DataGridView1.Rows.Count)
+        Assert.NotEmpty(Drop("notes.txt", "a.mp3", "b.flac"))
+        Assert.Equal({"4 files", False}, {Form1.lbtotalfiles.Text, Form1.Panel2.Visible})
     End Sub
 
     <Fact> Sub SelectingARow_ShowsThatFilesTag()
