@@ -8,7 +8,6 @@ Public Class addlyric
         Try
             Dim tagFile As TagLib.File = TagLib.File.Create(Form1.Textbox1.Text)
 
-            Dim filepath As String = Form1.Textbox1.Text
             Dim Lyric As String = tagFile.Tag.Lyrics
             ' Setting the text raises TextChanged, which refreshes the length and line counts
             ' set above.

@@ -1,6 +1,4 @@
-Imports VB = Microsoft.VisualBasic
 Imports System.IO
-Imports taglib
 Module fileoperation
     ''' <summary>
     ''' Switches the editing controls on or off from the grid row count. With no rows, every
@@ -120,7 +118,6 @@ Module fileoperation
                 Form1.PictureBox2.Visible = False
                 Form1.Label14.Visible = False
                 Form1.Panel2.Visible = True
-                Dim current_index As Integer = Form1.DataGridView1.Rows.Count
 
                 Form1.Label11.Text = $"{idx} files loaded"
                 ' The loop runs on the UI thread without processing messages, so the label
@@ -189,7 +186,6 @@ Module fileoperation
                     Form1.PictureBox2.Visible = False
                     Form1.Label14.Visible = False
                     Form1.Panel2.Visible = True
-                    Dim current_index As Integer = Form1.DataGridView1.Rows.Count
 
                     Form1.Label11.Text = $"{index} files loaded"
                     Form1.Label11.Refresh() ' Force refresh the label
