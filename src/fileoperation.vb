@@ -235,13 +235,11 @@ Module fileoperation
     ''' "1.5 KB", and 1023 gives "1023 B".
     ''' </summary>
     Private Function FormatFileSize(ByVal bytes As Long) As String
-        ' Each hex threshold equals its divisor: &H40000000 is 1073741824, &H100000 is 1048576
-        ' and &H400 is 1024.
-        If bytes >= &H40000000 Then ' GB
+        If bytes >= 1073741824 Then ' GB
             Return String.Format("{0:##.##} GB", bytes / 1073741824)
-        ElseIf bytes >= &H100000 Then ' MB
+        ElseIf bytes >= 1048576 Then ' MB
             Return String.Format("{0:##.##} MB", bytes / 1048576)
-        ElseIf bytes >= &H400 Then ' KB
+        ElseIf bytes >= 1024 Then ' KB
             Return String.Format("{0:##.##} KB", bytes / 1024)
         Else
             Return String.Format("{0} B", bytes)
