@@ -127,7 +127,7 @@ Module fileoperation
                 Dim tagFile As TagLib.File = TagLib.File.Create(szFileName)
                 Dim fileInfo As New FileInfo(szFileName)
 
-                Dim FileNames As String = fileInfo.Name
+                Dim FileName As String = fileInfo.Name
                 Dim FileSize As String = FormatFileSize(fileInfo.Length)
                 Dim FileTitle As String = tagFile.Tag.Title
                 ' Several performers are joined with commas; an empty list gives an empty
@@ -142,7 +142,7 @@ Module fileoperation
                 ' The values follow the grid's column order, with the full path in the last
                 ' column.
                 Form1.DataGridView1.Rows.Add(
-                    FileNames,
+                    FileName,
                     FileSize,
                     FileTitle,
                     FileArtist,
@@ -193,7 +193,7 @@ Module fileoperation
                     Dim tagFile As TagLib.File = TagLib.File.Create(szFileName)
                     Dim fileInfo = New FileInfo(szFileName)
 
-                    Dim FileNames As String = fileInfo.Name
+                    Dim FileName As String = fileInfo.Name
                     Dim FileSize As String = FormatFileSize(fileInfo.Length)
                     Dim FileTitle As String = tagFile.Tag.Title
                     Dim FileArtist As String = String.Join(", ", tagFile.Tag.Performers)
@@ -203,7 +203,7 @@ Module fileoperation
                     Dim FileBitrate As String = FormatBitrate(tagFile.Properties.AudioBitrate)
 
                     With Form1.DataGridView1
-                        .Rows.Add(FileNames, FileSize, FileTitle, FileArtist, FileAlbum, FileYear, FileDuration, FileBitrate, szFileName)
+                        .Rows.Add(FileName, FileSize, FileTitle, FileArtist, FileAlbum, FileYear, FileDuration, FileBitrate, szFileName)
                     End With
                 Catch ex As Exception
                     MsgBox(ex.Message)
